@@ -1,0 +1,315 @@
+Imports System.IO
+Public Class MainForm
+    Private Marker As Bitmap
+    Private MarkerLocation As Rectangle
+    Private Dragging As Boolean = False
+    Private OffsetX As Integer
+    Private OffsetY As Integer
+    Private SaveImage As Image
+    Private FileNameSave As String
+    Public OpenFileDialogg As String = My.Computer.FileSystem.SpecialDirectories.MyPictures
+    Public SaveFileDialogg As String = My.Computer.FileSystem.SpecialDirectories.Desktop
+    Public originalImage As Image
+    Public currentImage As Image
+    Public screenImageWidth As Integer = 0
+    Public screenImageHeight As Integer = 0
+    Public ImgLoadComplete As Integer = 0
+    ''' <summary>
+    ''' Increment and Value are given as strings, so they are converted to Decimal using the current
+    ''' culture's separators.
+    ''' </summary>
+    Public Zoomer As NumericUpDown = New NumericUpDown With {
+      .DecimalPlaces = 2,
+      .Increment = ("0,01"),
+      .Value = "1,00"
+    }
+
+    Public Sub New()
+        InitializeComponent()
+        AddHandler Me.Load, AddressOf MainForm_Load
+        AddHandler pbMain.LoadCompleted, AddressOf pbMain_LoadCompleted
+        AddHandler btnBlue.Click, AddressOf btnBlue_Click
+        AddHandler btnRed.Click, AddressOf btnRed_Click
+        AddHandler btnWhite.Click, AddressOf btnWhite_Click
+        AddHandler btnBlack.Click, AddressOf btnBlack_Click
+        AddHandler btnLeft.Click, AddressOf btnLeft_Click
+        AddHandler btnDown.Click, AddressOf btnDown_Click
+        AddHandler btnUp.Click, AddressOf btnUp_Click
+        AddHandler btnRight.Click, AddressOf btnRight_Click
+    End Sub
+
+    Private Sub MainForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        My.Settings.Save()
+    End Sub
+
+#Region "PicturePoint"
+  
+    Private Sub picCanvas_Paint(ByVal sender As Object,
+ ByVal e As PaintEventArgs) Handles pbMain.Paint
+        ' Marker is drawn over the picture box's own image on every paint, so it must be set
+        ' before the first paint. Dragging repaints it by calling Invalidate.
+        e.Graphics.DrawImage(Marker, MarkerLocation)
+    End Sub
+
+    Private Sub picCanvas_MouseDown(ByVal sender As Object,
+        ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles pbMain.MouseDown
+
+        If PointIsOverPicture(e.X, e.Y) Then
+            Dragging = True
+            ' Keeps the gap between the marker corner and the grab point, so the marker moves with
+            ' the cursor instead of jumping its corner onto it.
+            OffsetX = MarkerLocation.X - e.X
+            OffsetY = MarkerLocation.Y - e.Y
+        End If
+    End Sub
+
+    Private Sub picCanvas_MouseMove(ByVal sender As Object,
+  ByVal e As System.Windows.Forms.MouseEventArgs) _
+  Handles pbMain.MouseMove
+        If Dragging Then
+            MarkerLocation.X = e.X + OffsetX
+            MarkerLocation.Y = e.Y + OffsetY
+            pbMain.Invalidate()
+        Else
+            Dim c As Cursor = Cursors.Default
+            If PointIsOverPicture(e.X, e.Y) Then
+                c = Cursors.Hand
+            End If
+            If pbMain.Cursor <> c Then
+                pbMain.Cursor = c
+            End If
+        End If
+    End Sub
+
+    Private Sub picCanvas_MouseUp(ByVal sender As Object,
+        ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles pbMain.MouseUp
+        Dragging = False
+    End Sub
+
+    ''' <summary>
+    ''' Hit test in pbMain client coordinates against the marker's bounds and its alpha channel.
+    ''' </summary>
+    Private Function PointIsOverPicture(ByVal x As Integer,
+            ByVal y As Integer) As Boolean
+        ' Return False if the point is outside the picture's bounds.
+        If (x < MarkerLocation.Left) OrElse
+            (y < MarkerLocation.Top) OrElse
+            (x >= MarkerLocation.Right) OrElse
+            (y >= MarkerLocation.Bottom) Then Return False
+
+        ' Convert the coordinates into bitmap coordinates.
+        Dim bm_x As Integer = x - MarkerLocation.X
+        ' The bounds check above keeps these within 0..Width-1 and 0..Height-1, as GetPixel
+        ' requires.
+        Dim bm_y As Integer = y - MarkerLocation.Y
+
+        ' Return True if this part of the bitmap is opaque.
+        Return (Marker.GetPixel(bm_x, bm_y).A > 0)
+    End Function
+#End Region
+#Region "PicturesZoom"
+
+    Private Sub btnZoomOut_Click(sender As Object, e As EventArgs) Handles btnZoomOut.Click
+        ' Zooming runs only once ImgLoadComplete is -1 and the factor is positive.
+        If ImgLoadComplete = -1 And Zoomer.Value > 0 Then
+            Try
+                ' Both buttons stay disabled while resampling. They are re-enabled on success and
+                ' in the Catch, so a failure cannot leave them dead.
+                btnZoomOut.Enabled = False
+                btnZoomIn.Enabled = False
+                Zoomer.Value -= ("0,01")
+                ' Every step rescales the untouched original, so repeated steps do not add up
+                ' resampling loss.
+                currentImage = originalImage
+                Dim num As Double
+                ' ToString follows the current culture, but Val only accepts '.' as the decimal
+                ' point. For example, "0,99" becomes "0.99", which is 0.99.
+                Dim str As String = Zoomer.Value.ToString.Replace(",", ".")
+                num = Val(str)
+                Dim img As New Bitmap(currentImage)
+                ' For example, 4000x3000 at 0.99 gives 3960x2970. CInt rounds to the nearest whole
+                ' number.
+                Dim thumb As New Bitmap(CInt(img.Width * num),
+                                        CInt(img.Height * num))
+                Dim g As Graphics = Graphics.FromImage(thumb)
+                g.DrawImage(img, 0, 0, thumb.Width + 1, thumb.Height + 1)
+
+                screenImageWidth = thumb.Width
+                screenImageHeight = thumb.Height
+                ' pbMain uses AutoSize inside a panel with AutoScroll, so a larger image grows the
+                ' box and brings up scrollbars.
+                pbMain.Image = thumb
+                btnZoomOut.Enabled = True
+                btnZoomIn.Enabled = True
+            Catch ex As Exception
+                btnZoomOut.Enabled = True
+                btnZoomIn.Enabled = True
+            End Try
+
+        End If
+    End Sub
+
+    Private Sub btnZoomIn_Click(sender As Object, e As EventArgs) Handles btnZoomIn.Click
+        If ImgLoadComplete = -1 And Zoomer.Value > 0 Then
+            Try
+                btnZoomOut.Enabled = False
+                btnZoomIn.Enabled = False
+                Zoomer.Value += ("0,01")
+                currentImage = originalImage
+                Dim num As Double
+                Dim str As String = Zoomer.Value.ToString.Replace(",", ".")
+                num = Val(str)
+                Dim img As New Bitmap(currentImage)
+                Dim thumb As New Bitmap(CInt(img.Width * num),
+                                        CInt(img.Height * num))
+                Dim g As Graphics = Graphics.FromImage(thumb)
+                g.DrawImage(img, 0, 0, thumb.Width + 1, thumb.Height + 1)
+
+                screenImageWidth = thumb.Width
+                screenImageHeight = thumb.Height
+                pbMain.Image = thumb
+                btnZoomOut.Enabled = True
+                btnZoomIn.Enabled = True
+            Catch ex As Exception
+                btnZoomOut.Enabled = True
+                btnZoomIn.Enabled = True
+            End Try
+
+        End If
+    End Sub
+#End Region
+
+    Private Sub btnOpenFile_Click(sender As Object, e As EventArgs) Handles btnOpenFile.Click
+        OpenPicture.Title = "Asus Transformer Prime Wallpaper Maker...by PixelSmith™"
+        OpenPicture.InitialDirectory = OpenFileDialogg
+        OpenPicture.ShowDialog()
+        If OpenPicture.FileName.Length > 0 Then
+            If My.Computer.FileSystem.FileExists(OpenPicture.FileName) Then
+                ' Image.FromFile keeps the file locked for as long as originalImage lives.
+                originalImage = Image.FromFile(OpenPicture.FileName)
+                pbMain.ImageLocation = OpenPicture.FileName
+                ' Saved to settings now and written to disk on FormClosing.
+                OpenFileDialogg = Path.GetDirectoryName(OpenPicture.FileName)
+                My.Settings.OpenFileDial = OpenFileDialogg
+                SaveImage = Nothing
+                btnLeft.Enabled = True
+                btnDown.Enabled = True
+                btnUp.Enabled = True
+                btnRight.Enabled = True
+                Zoomer.Value = "1,00"
+            Else
+                MsgBox("File doesn't exist!")
+            End If
+        Else
+            MsgBox("No file selected!")
+        End If
+    End Sub
+
+#Region "MouseWheel"
+
+    Private Sub panelImage_MouseWheel(sender As Object, e As MouseEventArgs) Handles panelImage.MouseWheel
+        If e.Delta > 0 Then
+            MsgBox("Scrolled up!")
+        Else
+            MsgBox("Scrolled down!")
+        End If
+    End Sub
+    Private Sub pbMain_MouseWheel(sender As Object, e As MouseEventArgs) Handles pbMain.MouseWheel
+        If e.Delta > 0 Then
+            MsgBox("Scrolled up!")
+        Else
+            MsgBox("Scrolled down!")
+        End If
+    End Sub
+#End Region
+
+    Private Sub btnSavePhoto_Click(sender As Object, e As EventArgs) Handles btnSavePhoto.Click
+        Try
+            ' Mouse and marker coordinates are pbMain pixels, and the image sits at 0,0 unscaled.
+            ' So the crop is taken from the zoomed image, and the output always has the marker's
+            ' size.
+            Dim rect As New Rectangle(MarkerLocation.X, MarkerLocation.Y, Marker.Width, Marker.Height)
+            Dim image1 As Bitmap = New Bitmap(pbMain.Image, pbMain.Image.Width, pbMain.Image.Height)
+            Dim bm As Bitmap = New Bitmap(Marker.Width, Marker.Height)
+            Dim g As Graphics = Graphics.FromImage(bm)
+            ' Copies rect onto bm at 0,0. Any part of the marker lying past the image edge stays
+            ' transparent in the new bitmap.
+            g.DrawImage(image1,
+            0, 0, rect, GraphicsUnit.Pixel)
+            SaveImage = CType(bm.Clone, Image)
+
+            SavePicsDialog.Title = "Save Wallpaper - Asus Transformer Prime Wallpaper Maker...by PixelSmith™"
+            SavePicsDialog.InitialDirectory = SaveFileDialogg
+
+            SavePicsDialog.ShowDialog()
+
+            ' An empty FileName means the dialog was cancelled. SaveFile clears it after each save
+            ' so this check stays valid.
+            If SavePicsDialog.FileName.Length > 0 Then
+                FileNameSave = SavePicsDialog.FileName + SavePicsDialog.DefaultExt
+                SaveFileDialogg = Path.GetDirectoryName(FileNameSave)
+                My.Settings.SaveFileDial = SaveFileDialogg
+                SaveFile()
+            Else
+            End If
+        Catch ex As Exception
+        End Try
+    End Sub
+    Public Sub SaveFile()
+        ' EndsWith is case-sensitive, so a name ending in ".JPG" matches no branch and nothing is
+        ' written.
+        If FileNameSave.EndsWith(".jpg") = True Then
+            ' JPEG is written at the highest quality, 100. The other formats use their default
+            ' encoders.
+            SavePics(FileNameSave, SaveImage, 100)
+            SavePicsDialog.FileName = ""
+        ElseIf FileNameSave.EndsWith(".bmp") = True Then
+
+            SaveImage.Save(FileNameSave, Imaging.ImageFormat.Bmp)
+            SavePicsDialog.FileName = ""
+
+        ElseIf FileNameSave.EndsWith(".gif") = True Then
+
+            SaveImage.Save(FileNameSave, Imaging.ImageFormat.Gif)
+            SavePicsDialog.FileName = ""
+
+        ElseIf FileNameSave.EndsWith(".png") = True Then
+
+            SaveImage.Save(FileNameSave, Imaging.ImageFormat.Png)
+            SavePicsDialog.FileName = ""
+
+        End If
+    End Sub
+    Public Sub SavePics(ByVal path As String, ByVal img As Image, ByVal quality As Long)
+        ' The JPEG quality encoder parameter ranges from 0 to 100.
+        If quality < 0 OrElse quality > 100 Then
+            Throw New ArgumentOutOfRangeException("quality must be between 0 and 100.")
+        End If
+
+        Dim qualityParam As New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, quality)
+        'jpeg image codec 
+        Dim jpegCodec As System.Drawing.Imaging.ImageCodecInfo = GetEncodetInfo("image/jpeg")
+
+        Dim encoderParams As New System.Drawing.Imaging.EncoderParameters(1)
+        encoderParams.Param(0) = qualityParam
+        img.Save(path, jpegCodec, encoderParams)
+    End Sub
+    ''' <summary>
+    ''' Returns the first installed encoder whose MIME type matches exactly, or Nothing if none
+    ''' does.
+    ''' </summary>
+    Private Function GetEncodetInfo(ByVal mimeType As String) As System.Drawing.Imaging.ImageCodecInfo
+        Dim j As Integer
+        Dim encoders As System.Drawing.Imaging.ImageCodecInfo()
+        encoders = _
+            System.Drawing.Imaging.ImageCodecInfo.GetImageEncoders()
+        For j = 0 To encoders.Length - 1
+            If encoders(j).MimeType = mimeType Then
+                Return encoders(j)
+            End If
+        Next j
+        Return Nothing
+    End Function
+End Class
