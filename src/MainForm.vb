@@ -38,6 +38,71 @@ Public Class MainForm
         AddHandler btnRight.Click, AddressOf btnRight_Click
     End Sub
 
+    Private Sub MainForm_Load(sender As Object, e As EventArgs)
+        ' The folders remembered from the last run, where there are any.
+        If My.Settings.OpenFileDial <> "" Then OpenFileDialogg = My.Settings.OpenFileDial
+        If My.Settings.SaveFileDial <> "" Then SaveFileDialogg = My.Settings.SaveFileDial
+        SetMarker(Color.Blue)
+    End Sub
+
+    Private Sub pbMain_LoadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
+        ImgLoadComplete = -1
+        btnZoomIn.Enabled = True
+        btnZoomOut.Enabled = True
+        ' Mono's double-buffered PictureBox paints no 24 bpp image (every JPEG), so a 32 bpp copy is shown.
+        pbMain.Image = New Bitmap(pbMain.Image)
+    End Sub
+
+#Region "Marker"
+
+    ''' <summary>
+    ''' The marker is the wallpaper's size, transparent inside a frame of the given colour. It keeps its place.
+    ''' </summary>
+    Private Sub SetMarker(frameColor As Color)
+        Marker = New Bitmap(1280, 800)
+        Dim g As Graphics = Graphics.FromImage(Marker)
+        g.DrawRectangle(New Pen(frameColor, 6), 3, 3, Marker.Width - 6, Marker.Height - 6)
+        MarkerLocation.Size = Marker.Size
+        pbMain.Invalidate()
+    End Sub
+
+    Private Sub btnBlue_Click(sender As Object, e As EventArgs)
+        SetMarker(Color.Blue)
+    End Sub
+
+    Private Sub btnRed_Click(sender As Object, e As EventArgs)
+        SetMarker(Color.Red)
+    End Sub
+
+    Private Sub btnWhite_Click(sender As Object, e As EventArgs)
+        SetMarker(Color.White)
+    End Sub
+
+    Private Sub btnBlack_Click(sender As Object, e As EventArgs)
+        SetMarker(Color.Black)
+    End Sub
+
+    Private Sub btnLeft_Click(sender As Object, e As EventArgs)
+        MarkerLocation.X -= 1
+        pbMain.Invalidate()
+    End Sub
+
+    Private Sub btnDown_Click(sender As Object, e As EventArgs)
+        MarkerLocation.Y += 1
+        pbMain.Invalidate()
+    End Sub
+
+    Private Sub btnUp_Click(sender As Object, e As EventArgs)
+        MarkerLocation.Y -= 1
+        pbMain.Invalidate()
+    End Sub
+
+    Private Sub btnRight_Click(sender As Object, e As EventArgs)
+        MarkerLocation.X += 1
+        pbMain.Invalidate()
+    End Sub
+#End Region
+
     Private Sub MainForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Settings.Save()
     End Sub
