@@ -14,14 +14,10 @@ Public Class MainForm
     Public screenImageWidth As Integer = 0
     Public screenImageHeight As Integer = 0
     Public ImgLoadComplete As Integer = 0
-    ''' <summary>
-    ''' Increment and Value are given as strings, so they are converted to Decimal using the current
-    ''' culture's separators.
-    ''' </summary>
     Public Zoomer As NumericUpDown = New NumericUpDown With {
       .DecimalPlaces = 2,
-      .Increment = ("0,01"),
-      .Value = "1,00"
+      .Increment = 0.01D,
+      .Value = 1D
     }
 
     Public Sub New()
@@ -184,7 +180,7 @@ Public Class MainForm
                 ' in the Catch, so a failure cannot leave them dead.
                 btnZoomOut.Enabled = False
                 btnZoomIn.Enabled = False
-                Zoomer.Value -= ("0,01")
+                Zoomer.Value -= 0.01D
                 ' Every step rescales the untouched original, so repeated steps do not add up
                 ' resampling loss.
                 currentImage = originalImage
@@ -221,7 +217,7 @@ Public Class MainForm
             Try
                 btnZoomOut.Enabled = False
                 btnZoomIn.Enabled = False
-                Zoomer.Value += ("0,01")
+                Zoomer.Value += 0.01D
                 currentImage = originalImage
                 Dim num As Double
                 Dim str As String = Zoomer.Value.ToString.Replace(",", ".")
@@ -263,7 +259,7 @@ Public Class MainForm
                 btnDown.Enabled = True
                 btnUp.Enabled = True
                 btnRight.Enabled = True
-                Zoomer.Value = "1,00"
+                Zoomer.Value = 1D
             Else
                 MsgBox("File doesn't exist!")
             End If
@@ -323,24 +319,22 @@ Public Class MainForm
         End Try
     End Sub
     Public Sub SaveFile()
-        ' EndsWith is case-sensitive, so a name ending in ".JPG" matches no branch and nothing is
-        ' written.
-        If FileNameSave.EndsWith(".jpg") = True Then
+        If FileNameSave.EndsWith(".jpg", StringComparison.OrdinalIgnoreCase) = True Then
             ' JPEG is written at the highest quality, 100. The other formats use their default
             ' encoders.
             SavePics(FileNameSave, SaveImage, 100)
             SavePicsDialog.FileName = ""
-        ElseIf FileNameSave.EndsWith(".bmp") = True Then
+        ElseIf FileNameSave.EndsWith(".bmp", StringComparison.OrdinalIgnoreCase) = True Then
 
             SaveImage.Save(FileNameSave, Imaging.ImageFormat.Bmp)
             SavePicsDialog.FileName = ""
 
-        ElseIf FileNameSave.EndsWith(".gif") = True Then
+        ElseIf FileNameSave.EndsWith(".gif", StringComparison.OrdinalIgnoreCase) = True Then
 
             SaveImage.Save(FileNameSave, Imaging.ImageFormat.Gif)
             SavePicsDialog.FileName = ""
 
-        ElseIf FileNameSave.EndsWith(".png") = True Then
+        ElseIf FileNameSave.EndsWith(".png", StringComparison.OrdinalIgnoreCase) = True Then
 
             SaveImage.Save(FileNameSave, Imaging.ImageFormat.Png)
             SavePicsDialog.FileName = ""

@@ -125,6 +125,7 @@ Public Class MainFormTests
         Assert.Equal(Imaging.PixelFormat.Format32bppArgb, Form.pbMain.Image.PixelFormat)
         Assert.True(Form.btnLeft.Enabled And Form.btnDown.Enabled And Form.btnUp.Enabled And Form.btnRight.Enabled)
         Assert.True(Form.btnZoomIn.Enabled And Form.btnZoomOut.Enabled)
+        Assert.Equal(1D, Form.Zoomer.Value)
         Assert.Equal(Path.GetDirectoryName(Photo), Form.OpenFileDialogg)
     End Sub
 
@@ -178,6 +179,51 @@ Public Class MainFormTests
         Form.btnLeft.PerformClick()
         Form.btnUp.PerformClick()
         Assert.Equal(New Point(1, 0), MarkerLocation().Location)
+    End Sub
+
+    <Fact>
+    Public Sub ZoomStepsOneHundredthOfTheOriginalInAnyCulture()
+        Threading.Thread.CurrentThread.CurrentCulture = CultureInfo.GetCultureInfo("en-US")
+        Form.originalImage = Image.FromFile(Photo)
+        Form.btnZoomIn.Enabled = True
+        Form.btnZoomIn.PerformClick()
+        Assert.Null(Form.pbMain.Image)
+
+        OpenPhoto()
+        Form.btnZoomOut.PerformClick()
+        Assert.Equal(New Size(1980, 1485), Form.pbMain.Image.Size)
+        Form.btnZoomIn.PerformClick()
+        Form.btnZoomIn.PerformClick()
+        Assert.Equal(New Size(2020, 1515), Form.pbMain.Image.Size)
+    End Sub
+
+    <Fact>
+    Public Sub SaveWallpaperWritesThePartUnderTheMarker()
+        OpenPhoto()
+        Form.btnRight.PerformClick()
+        Form.btnRight.PerformClick()
+        Form.btnDown.PerformClick()
+        Dim saved As String = Path.Combine(Folder, "wall.PNG")
+        Answering(AddressOf Form.btnSavePhoto.PerformClick, saved)
+
+        Using wall As New Bitmap(saved), shown As New Bitmap(Form.pbMain.Image)
+            Assert.Equal(New Size(1280, 800), wall.Size)
+            For Each p In {New Point(0, 0), New Point(700, 50), New Point(1279, 799)}
+                Assert.Equal(shown.GetPixel(p.X + 2, p.Y + 1), wall.GetPixel(p.X, p.Y))
+            Next
+        End Using
+        Assert.Equal(Folder, AppSettings.Default.SaveFileDial)
+    End Sub
+
+    <Fact>
+    Public Sub SaveWallpaperWritesAJpegForAnUpperCaseJpgEnding()
+        OpenPhoto()
+        Dim saved As String = Path.Combine(Folder, "wall.JPG")
+        Answering(AddressOf Form.btnSavePhoto.PerformClick, saved)
+
+        Using wall As Image = Image.FromFile(saved)
+            Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, wall.RawFormat.Guid)
+        End Using
     End Sub
 
     <Fact>
