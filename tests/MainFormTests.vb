@@ -28,6 +28,7 @@ Public Class MainFormTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Dispose()
+        Directory.Delete(Folder, True)
     End Sub
 
     ''' <summary>
