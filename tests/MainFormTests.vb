@@ -80,8 +80,8 @@ Public Class MainFormTests
         End While
     End Sub
 
-    Private Function Marker() As Bitmap
-        Return CType(GetType(MainForm).GetField("Marker", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Form), Bitmap)
+    Private Shared Function Marker(shown As MainForm) As Bitmap
+        Return CType(GetType(MainForm).GetField("Marker", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(shown), Bitmap)
     End Function
 
     Private Function MarkerLocation() As Rectangle
@@ -105,7 +105,7 @@ Public Class MainFormTests
                 timer.Stop()
                 shown = Application.OpenForms.OfType(Of MainForm).First()
                 toolbarShown = shown.ToolStrip1.Visible
-                corner = CType(GetType(MainForm).GetField("Marker", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(shown), Bitmap).GetPixel(1, 1)
+                corner = Marker(shown).GetPixel(1, 1)
                 shown.Close()
             End Sub
         timer.Start()
@@ -147,8 +147,8 @@ Public Class MainFormTests
         For Each choice In {(Form.btnRed, Color.Red), (Form.btnWhite, Color.White), (Form.btnBlack, Color.Black), (Form.btnBlue, Color.Blue)}
             choice.Item1.PerformClick()
 
-            Assert.Equal(choice.Item2.ToArgb(), Marker().GetPixel(1, 1).ToArgb())
-            Assert.Equal(0, Marker().GetPixel(640, 400).A)
+            Assert.Equal(choice.Item2.ToArgb(), Marker(Form).GetPixel(1, 1).ToArgb())
+            Assert.Equal(0, Marker(Form).GetPixel(640, 400).A)
             Assert.Equal(New Rectangle(1, 0, 1280, 800), MarkerLocation())
         Next
     End Sub
