@@ -15,6 +15,13 @@ Public Class MainFormTests
     Private ReadOnly Folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName
     Private ReadOnly Form As New MainForm()
 
+    Public Sub New()
+        ' The dialogs start in this test's empty folder: Mono's file dialog deadlocks when it is answered
+        ' while it still makes thumbnails of the photos in the folder it shows.
+        AppSettings.Default.OpenFileDial = Folder
+        AppSettings.Default.SaveFileDial = Folder
+    End Sub
+
     ''' <summary>A 2000 x 1500 JPEG whose colour changes both across and down, in a folder of its own.</summary>
     Private Shared Function MakePhoto() As String
         Dim name As String = Path.Combine(Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())).FullName, "photo.jpg")
@@ -236,7 +243,6 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub FoldersAreWrittenOnClosingAndReadAtTheNextStart()
-        AppSettings.Default.OpenFileDial = ""
         OpenPhoto()
         Form.Close()
         AppSettings.Default.Reload()
