@@ -46,7 +46,9 @@ Public Class MainForm
         btnZoomIn.Enabled = True
         btnZoomOut.Enabled = True
         ' Mono's double-buffered PictureBox paints no 24 bpp image (every JPEG), so a 32 bpp copy is shown.
-        pbMain.Image = New Bitmap(pbMain.Image)
+        Dim loaded As Image = pbMain.Image
+        pbMain.Image = New Bitmap(loaded)
+        loaded.Dispose()
     End Sub
 
 #Region "Marker"
@@ -196,17 +198,22 @@ Public Class MainForm
                                         CInt(img.Height * num))
                 Dim g As Graphics = Graphics.FromImage(thumb)
                 g.DrawImage(img, 0, 0, thumb.Width + 1, thumb.Height + 1)
+                g.Dispose()
+                img.Dispose()
 
                 screenImageWidth = thumb.Width
                 screenImageHeight = thumb.Height
                 ' pbMain uses AutoSize inside a panel with AutoScroll, so a larger image grows the
                 ' box and brings up scrollbars.
+                Dim shown As Image = pbMain.Image
                 pbMain.Image = thumb
+                shown.Dispose()
                 btnZoomOut.Enabled = True
                 btnZoomIn.Enabled = True
             Catch ex As Exception
                 btnZoomOut.Enabled = True
                 btnZoomIn.Enabled = True
+                MsgBox("Can't zoom out: " & ex.Message)
             End Try
 
         End If
@@ -227,10 +234,14 @@ Public Class MainForm
                                         CInt(img.Height * num))
                 Dim g As Graphics = Graphics.FromImage(thumb)
                 g.DrawImage(img, 0, 0, thumb.Width + 1, thumb.Height + 1)
+                g.Dispose()
+                img.Dispose()
 
                 screenImageWidth = thumb.Width
                 screenImageHeight = thumb.Height
+                Dim shown As Image = pbMain.Image
                 pbMain.Image = thumb
+                shown.Dispose()
                 btnZoomOut.Enabled = True
                 btnZoomIn.Enabled = True
             Catch ex As Exception
@@ -249,7 +260,9 @@ Public Class MainForm
         If OpenPicture.FileName.Length > 0 Then
             If My.Computer.FileSystem.FileExists(OpenPicture.FileName) Then
                 ' Image.FromFile keeps the file locked for as long as originalImage lives.
+                Dim previous As Image = originalImage
                 originalImage = Image.FromFile(OpenPicture.FileName)
+                If previous IsNot Nothing Then previous.Dispose()
                 pbMain.ImageLocation = OpenPicture.FileName
                 ' Saved to settings now and written to disk on FormClosing.
                 OpenFileDialogg = Path.GetDirectoryName(OpenPicture.FileName)
@@ -299,7 +312,10 @@ Public Class MainForm
             ' transparent in the new bitmap.
             g.DrawImage(image1,
             0, 0, rect, GraphicsUnit.Pixel)
+            g.Dispose()
+            image1.Dispose()
             SaveImage = CType(bm.Clone, Image)
+            bm.Dispose()
 
             SavePicsDialog.Title = "Save Wallpaper - Asus Transformer Prime Wallpaper Maker...by PixelSmith™"
             SavePicsDialog.InitialDirectory = SaveFileDialogg
@@ -316,6 +332,7 @@ Public Class MainForm
             Else
             End If
         Catch ex As Exception
+            MsgBox("Wallpaper not saved: " & ex.Message)
         End Try
     End Sub
     Public Sub SaveFile()

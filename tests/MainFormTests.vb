@@ -198,8 +198,10 @@ Public Class MainFormTests
         Assert.Null(Form.pbMain.Image)
 
         OpenPhoto()
+        Dim before As Image = Form.pbMain.Image
         Form.btnZoomOut.PerformClick()
         Assert.Equal(New Size(1980, 1485), Form.pbMain.Image.Size)
+        Assert.Throws(Of ArgumentException)(Function() before.Width)
         Form.btnZoomIn.PerformClick()
         Form.btnZoomIn.PerformClick()
         Assert.Equal(New Size(2020, 1515), Form.pbMain.Image.Size)
@@ -207,6 +209,9 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub SaveWallpaperWritesThePartUnderTheMarker()
+        Form.Show()
+        Assert.StartsWith("Wallpaper not saved", Answering(AddressOf Form.btnSavePhoto.PerformClick))
+
         OpenPhoto()
         Form.btnRight.PerformClick()
         Form.btnRight.PerformClick()
