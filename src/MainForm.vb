@@ -7,8 +7,8 @@ Public Class MainForm
     Private OffsetY As Integer
     Private SaveImage As Image
     Private FileNameSave As String
-    Public OpenFileDialogg As String = My.Computer.FileSystem.SpecialDirectories.MyPictures
-    Public SaveFileDialogg As String = My.Computer.FileSystem.SpecialDirectories.Desktop
+    Public OpenFolder As String = My.Computer.FileSystem.SpecialDirectories.MyPictures
+    Public SaveFolder As String = My.Computer.FileSystem.SpecialDirectories.Desktop
     Public originalImage As Image
     Public currentImage As Image
     Public screenImageWidth As Integer = 0
@@ -36,8 +36,8 @@ Public Class MainForm
 
     Private Sub MainForm_Load(sender As Object, e As EventArgs)
         ' The folders remembered from the last run, where there are any.
-        If My.Settings.OpenFileDial <> "" Then OpenFileDialogg = My.Settings.OpenFileDial
-        If My.Settings.SaveFileDial <> "" Then SaveFileDialogg = My.Settings.SaveFileDial
+        If My.Settings.OpenFileDial <> "" Then OpenFolder = My.Settings.OpenFileDial
+        If My.Settings.SaveFileDial <> "" Then SaveFolder = My.Settings.SaveFileDial
         SetMarker(Color.Blue)
     End Sub
 
@@ -107,18 +107,18 @@ Public Class MainForm
 
 #Region "PicturePoint"
   
-    Private Sub picCanvas_Paint(ByVal sender As Object,
+    Private Sub pbMain_Paint(ByVal sender As Object,
  ByVal e As PaintEventArgs) Handles pbMain.Paint
         ' Marker is drawn over the picture box's own image on every paint, so it must be set
         ' before the first paint. Dragging repaints it by calling Invalidate.
         e.Graphics.DrawImage(Marker, MarkerLocation)
     End Sub
 
-    Private Sub picCanvas_MouseDown(ByVal sender As Object,
+    Private Sub pbMain_MouseDown(ByVal sender As Object,
         ByVal e As System.Windows.Forms.MouseEventArgs) _
         Handles pbMain.MouseDown
 
-        If PointIsOverPicture(e.X, e.Y) Then
+        If PointIsOverMarker(e.X, e.Y) Then
             Dragging = True
             ' Keeps the gap between the marker corner and the grab point, so the marker moves with
             ' the cursor instead of jumping its corner onto it.
@@ -127,7 +127,7 @@ Public Class MainForm
         End If
     End Sub
 
-    Private Sub picCanvas_MouseMove(ByVal sender As Object,
+    Private Sub pbMain_MouseMove(ByVal sender As Object,
   ByVal e As System.Windows.Forms.MouseEventArgs) _
   Handles pbMain.MouseMove
         If Dragging Then
@@ -136,7 +136,7 @@ Public Class MainForm
             pbMain.Invalidate()
         Else
             Dim c As Cursor = Cursors.Default
-            If PointIsOverPicture(e.X, e.Y) Then
+            If PointIsOverMarker(e.X, e.Y) Then
                 c = Cursors.Hand
             End If
             If pbMain.Cursor <> c Then
@@ -145,7 +145,7 @@ Public Class MainForm
         End If
     End Sub
 
-    Private Sub picCanvas_MouseUp(ByVal sender As Object,
+    Private Sub pbMain_MouseUp(ByVal sender As Object,
         ByVal e As System.Windows.Forms.MouseEventArgs) _
         Handles pbMain.MouseUp
         Dragging = False
@@ -154,9 +154,9 @@ Public Class MainForm
     ''' <summary>
     ''' Hit test in pbMain client coordinates against the marker's bounds and its alpha channel.
     ''' </summary>
-    Private Function PointIsOverPicture(ByVal x As Integer,
+    Private Function PointIsOverMarker(ByVal x As Integer,
             ByVal y As Integer) As Boolean
-        ' Return False if the point is outside the picture's bounds.
+        ' Return False if the point is outside the marker's bounds.
         If (x < MarkerLocation.Left) OrElse
             (y < MarkerLocation.Top) OrElse
             (x >= MarkerLocation.Right) OrElse
@@ -255,7 +255,7 @@ Public Class MainForm
 
     Private Sub btnOpenFile_Click(sender As Object, e As EventArgs) Handles btnOpenFile.Click
         OpenPicture.Title = "Asus Transformer Prime Wallpaper Maker...by PixelSmith™"
-        OpenPicture.InitialDirectory = OpenFileDialogg
+        OpenPicture.InitialDirectory = OpenFolder
         OpenPicture.ShowDialog()
         If OpenPicture.FileName.Length > 0 Then
             If My.Computer.FileSystem.FileExists(OpenPicture.FileName) Then
@@ -265,8 +265,8 @@ Public Class MainForm
                 If previous IsNot Nothing Then previous.Dispose()
                 pbMain.ImageLocation = OpenPicture.FileName
                 ' Saved to settings now and written to disk on FormClosing.
-                OpenFileDialogg = Path.GetDirectoryName(OpenPicture.FileName)
-                My.Settings.OpenFileDial = OpenFileDialogg
+                OpenFolder = Path.GetDirectoryName(OpenPicture.FileName)
+                My.Settings.OpenFileDial = OpenFolder
                 SaveImage = Nothing
                 btnLeft.Enabled = True
                 btnDown.Enabled = True
@@ -318,7 +318,7 @@ Public Class MainForm
             bm.Dispose()
 
             SavePicsDialog.Title = "Save Wallpaper - Asus Transformer Prime Wallpaper Maker...by PixelSmith™"
-            SavePicsDialog.InitialDirectory = SaveFileDialogg
+            SavePicsDialog.InitialDirectory = SaveFolder
 
             SavePicsDialog.ShowDialog()
 
@@ -326,8 +326,8 @@ Public Class MainForm
             ' so this check stays valid.
             If SavePicsDialog.FileName.Length > 0 Then
                 FileNameSave = SavePicsDialog.FileName + SavePicsDialog.DefaultExt
-                SaveFileDialogg = Path.GetDirectoryName(FileNameSave)
-                My.Settings.SaveFileDial = SaveFileDialogg
+                SaveFolder = Path.GetDirectoryName(FileNameSave)
+                My.Settings.SaveFileDial = SaveFolder
                 SaveFile()
             Else
             End If
@@ -366,7 +366,7 @@ Public Class MainForm
 
         Dim qualityParam As New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, quality)
         'jpeg image codec 
-        Dim jpegCodec As System.Drawing.Imaging.ImageCodecInfo = GetEncodetInfo("image/jpeg")
+        Dim jpegCodec As System.Drawing.Imaging.ImageCodecInfo = GetEncoderInfo("image/jpeg")
 
         Dim encoderParams As New System.Drawing.Imaging.EncoderParameters(1)
         encoderParams.Param(0) = qualityParam
@@ -376,7 +376,7 @@ Public Class MainForm
     ''' Returns the first installed encoder whose MIME type matches exactly, or Nothing if none
     ''' does.
     ''' </summary>
-    Private Function GetEncodetInfo(ByVal mimeType As String) As System.Drawing.Imaging.ImageCodecInfo
+    Private Function GetEncoderInfo(ByVal mimeType As String) As System.Drawing.Imaging.ImageCodecInfo
         Dim j As Integer
         Dim encoders As System.Drawing.Imaging.ImageCodecInfo()
         encoders = _

@@ -120,8 +120,8 @@ Public Class MainFormTests
         timer.Dispose()
 
         Assert.True(toolbarShown)
-        Assert.Equal(Folder, shown.OpenFileDialogg)
-        Assert.Equal(Path.GetTempPath(), shown.SaveFileDialogg)
+        Assert.Equal(Folder, shown.OpenFolder)
+        Assert.Equal(Path.GetTempPath(), shown.SaveFolder)
         Assert.Equal(Color.Blue.ToArgb(), corner.ToArgb())
     End Sub
 
@@ -134,7 +134,7 @@ Public Class MainFormTests
         Assert.True(Form.btnLeft.Enabled And Form.btnDown.Enabled And Form.btnUp.Enabled And Form.btnRight.Enabled)
         Assert.True(Form.btnZoomIn.Enabled And Form.btnZoomOut.Enabled)
         Assert.Equal(1D, Form.Zoomer.Value)
-        Assert.Equal(Path.GetDirectoryName(Photo), Form.OpenFileDialogg)
+        Assert.Equal(Path.GetDirectoryName(Photo), Form.OpenFolder)
     End Sub
 
     <Fact>
@@ -255,7 +255,7 @@ Public Class MainFormTests
         Assert.Equal(Path.GetDirectoryName(Photo), AppSettings.Default.OpenFileDial)
         Using nextRun As New MainForm()
             nextRun.Show()
-            Assert.Equal(Path.GetDirectoryName(Photo), nextRun.OpenFileDialogg)
+            Assert.Equal(Path.GetDirectoryName(Photo), nextRun.OpenFolder)
         End Using
     End Sub
 End Class
