@@ -182,15 +182,13 @@ Public Class MainForm
                 ' in the Catch, so a failure cannot leave them dead.
                 btnZoomOut.Enabled = False
                 btnZoomIn.Enabled = False
-                Zoomer.Value -= 0.01D
+                Zoomer.Value -= Zoomer.Increment
                 ' Every step rescales the untouched original, so repeated steps do not add up
                 ' resampling loss.
                 currentImage = originalImage
-                Dim num As Double
                 ' ToString follows the current culture, but Val only accepts '.' as the decimal
                 ' point. For example, "0,99" becomes "0.99", which is 0.99.
-                Dim str As String = Zoomer.Value.ToString.Replace(",", ".")
-                num = Val(str)
+                Dim num As Double = Val(Zoomer.Value.ToString.Replace(",", "."))
                 Dim img As New Bitmap(currentImage)
                 ' For example, 4000x3000 at 0.99 gives 3960x2970. CInt rounds to the nearest whole
                 ' number.
@@ -224,11 +222,9 @@ Public Class MainForm
             Try
                 btnZoomOut.Enabled = False
                 btnZoomIn.Enabled = False
-                Zoomer.Value += 0.01D
+                Zoomer.Value += Zoomer.Increment
                 currentImage = originalImage
-                Dim num As Double
-                Dim str As String = Zoomer.Value.ToString.Replace(",", ".")
-                num = Val(str)
+                Dim num As Double = Val(Zoomer.Value.ToString.Replace(",", "."))
                 Dim img As New Bitmap(currentImage)
                 Dim thumb As New Bitmap(CInt(img.Width * num),
                                         CInt(img.Height * num))
@@ -314,8 +310,7 @@ Public Class MainForm
             0, 0, rect, GraphicsUnit.Pixel)
             g.Dispose()
             image1.Dispose()
-            SaveImage = CType(bm.Clone, Image)
-            bm.Dispose()
+            SaveImage = bm
 
             SavePicsDialog.Title = "Save Wallpaper - Asus Transformer Prime Wallpaper Maker...by PixelSmith™"
             SavePicsDialog.InitialDirectory = SaveFolder
@@ -329,29 +324,28 @@ Public Class MainForm
                 SaveFolder = Path.GetDirectoryName(FileNameSave)
                 My.Settings.SaveFileDial = SaveFolder
                 SaveFile()
-            Else
             End If
         Catch ex As Exception
             MsgBox("Wallpaper not saved: " & ex.Message)
         End Try
     End Sub
     Public Sub SaveFile()
-        If FileNameSave.EndsWith(".jpg", StringComparison.OrdinalIgnoreCase) = True Then
+        If FileNameSave.EndsWith(".jpg", StringComparison.OrdinalIgnoreCase) Then
             ' JPEG is written at the highest quality, 100. The other formats use their default
             ' encoders.
             SavePics(FileNameSave, SaveImage, 100)
             SavePicsDialog.FileName = ""
-        ElseIf FileNameSave.EndsWith(".bmp", StringComparison.OrdinalIgnoreCase) = True Then
+        ElseIf FileNameSave.EndsWith(".bmp", StringComparison.OrdinalIgnoreCase) Then
 
             SaveImage.Save(FileNameSave, Imaging.ImageFormat.Bmp)
             SavePicsDialog.FileName = ""
 
-        ElseIf FileNameSave.EndsWith(".gif", StringComparison.OrdinalIgnoreCase) = True Then
+        ElseIf FileNameSave.EndsWith(".gif", StringComparison.OrdinalIgnoreCase) Then
 
             SaveImage.Save(FileNameSave, Imaging.ImageFormat.Gif)
             SavePicsDialog.FileName = ""
 
-        ElseIf FileNameSave.EndsWith(".png", StringComparison.OrdinalIgnoreCase) = True Then
+        ElseIf FileNameSave.EndsWith(".png", StringComparison.OrdinalIgnoreCase) Then
 
             SaveImage.Save(FileNameSave, Imaging.ImageFormat.Png)
             SavePicsDialog.FileName = ""
