@@ -6,7 +6,7 @@ Imports Asus_Transformer_Prime_Wallpaper_Maker
 Imports AppSettings = Asus_Transformer_Prime_Wallpaper_Maker.My.MySettings
 
 ''' <summary>
-''' Drives MainForm through its own controls and dialogs under Mono and Xvfb, one test a job.
+''' Drives MainForm through its own controls and dialogs under Mono and Xvfb.
 ''' </summary>
 Public Class MainFormTests
     Implements IDisposable
